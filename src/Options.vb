@@ -1,4 +1,3 @@
-Imports Bluetooth
 
 Public Class Options
     Dim BTsettings As New clsBT

@@ -516,7 +516,7 @@ Public Class SelbeFen
 
         ' Any exception from the registration lookup counts as not registered.
         Try
-            If Reg.BTclientaddress.Contains(strRadio) Then
+            If strRadio.Length > 0 AndAlso Reg.BTclientaddress.Contains(strRadio) Then
                 Return True
             Else
                 Return False

@@ -1,0 +1,3 @@
+Public Class SplashScreen
+
+End Class

@@ -1,0 +1,74 @@
+Imports Microsoft.Win32
+Imports TelneVo
+
+''' <summary>
+''' Gives each test its own air, install folder, inbox and settings, and drives the forms as a
+''' user would: shown, clicked, waited on while their messages are pumped.
+''' </summary>
+Friend Module Harness
+    Public Const SettingsKey As String = "Software\DORLALIA Software Co\SelbeFen for PPC\Settings"
+    Public Const RadioAddress As String = "00A0C6E1F2B3"
+
+    Public Air, Install, Inbox As String
+
+    Private ReadOnly Shipped As String = AppDomain.CurrentDomain.BaseDirectory
+
+    Public Sub NewWorld(Optional ByVal withRadio As Boolean = True)
+        Dim root As String = Path.Combine(If(Environment.GetEnvironmentVariable("TEST_RUN"), Path.GetTempPath()), Guid.NewGuid().ToString("N"))
+        Air = Path.Combine(root, "air")
+        Install = Path.Combine(root, "install")
+        Inbox = Path.Combine(root, "inbox")
+        CopyFolder(Path.Combine(Shipped, "air"), Air)
+        CopyFolder(Path.Combine(Shipped, "Install"), Install)
+        Directory.CreateDirectory(Inbox)
+        If Not withRadio Then File.Delete(Path.Combine(Air, "radio"))
+        Environment.SetEnvironmentVariable("BLUETOOTH_AIR", Air)
+        Registry.LocalMachine.DeleteSubKeyTree(SettingsKey, False)
+        Dim key As RegistryKey = Registry.LocalMachine.CreateSubKey(SettingsKey)
+        key.SetValue("Install path", Install)
+        key.SetValue("InboxFolderPath", Inbox)
+    End Sub
+
+    Private Sub CopyFolder(ByVal source As String, ByVal target As String)
+        Directory.CreateDirectory(target)
+        For Each f As String In Directory.GetFiles(source)
+            File.Copy(f, Path.Combine(target, Path.GetFileName(f)))
+        Next
+        For Each d As String In Directory.GetDirectories(source)
+            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
+        Next
+    End Sub
+
+    Public Function StartMain() As SelbeFen
+        Dim main As New SelbeFen
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>Pumps the forms' messages until the condition holds; False after the timeout.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
+        Dim until As DateTime = DateTime.Now.AddSeconds(seconds)
+        Do
+            Application.DoEvents()
+            If condition() Then Return True
+            Threading.Thread.Sleep(20)
+        Loop While DateTime.Now < until
+        Return False
+    End Function
+
+    Public Function OpenForm(Of T As Form)() As T
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is T Then Return DirectCast(f, T)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Closes every form a test left open.</summary>
+    Public Sub CloseAll()
+        For Each f As Form In New ArrayList(Application.OpenForms)
+            f.Close()
+        Next
+        Application.DoEvents()
+    End Sub
+End Module
