@@ -46,17 +46,6 @@ Friend Module Harness
         Return main
     End Function
 
-    ''' <summary>Pumps the forms' messages until the condition holds; False after the timeout.</summary>
-    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
-        Dim until As DateTime = DateTime.Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If condition() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While DateTime.Now < until
-        Return False
-    End Function
-
     Public Function OpenForm(Of T As Form)() As T
         For Each f As Form In Application.OpenForms
             If TypeOf f Is T Then Return DirectCast(f, T)
