@@ -20,8 +20,10 @@ if [ ! -f "$settings/values.xml" ]; then
 XML
 fi
 export MONO_REGISTRY_PATH="$RUN/registry" MONO_IOMAP=all BLUETOOTH_AIR="$RUN/air"
+exe="$PWD/src/bin/Debug/net48/TelneVo.exe"
+cd "$RUN"   # the program writes its command file into the current folder
 if [ -n "${DISPLAY:-}" ]; then
-  exec mono src/bin/Debug/net48/TelneVo.exe
+  exec mono "$exe"
 else
-  exec xvfb-run -a mono src/bin/Debug/net48/TelneVo.exe
+  exec xvfb-run -a mono "$exe"
 fi

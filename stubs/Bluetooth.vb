@@ -1,7 +1,8 @@
 ' Stand-in for the Bluetooth library that the program was written against: no radio or phone is
 ' driven here. It plays the air around this machine's radio with the folder that the environment
-' variable BLUETOOTH_AIR names (radio, mode, inbox/SENDER/NAME, devices/ADDRESS/), as
-' ../shared/STANDIN.md lays it out.
+' variable BLUETOOTH_AIR names (radio, mode, inbox/SENDER/NAME, devices/ADDRESS/), and the server
+' that the program commands is a device there whose folder holds files/, as ../shared/STANDIN.md
+' lays it out.
 
 Namespace Bluetooth.Net
 
@@ -19,6 +20,54 @@ Namespace Bluetooth.Net
             Next
             Return Nothing
         End Function
+    End Module
+
+    ''' <summary>
+    ''' The server stand-in, a device whose folder holds files/: it records each command in its
+    ''' commands.txt and answers by pushing files back to this machine, into inbox/ITS ADDRESS/.
+    ''' </summary>
+    Friend Module Server
+        Private ReadOnly SettingNames As String() = {"SendingType", "DiscoverDevsTimer", "RememberDevsTimer", "DiscoveryLenght", "Ordering", "PersonalSending", "Lottery", "Campaign"}
+        Private ReadOnly SendingTypes As String() = {"Single", "Multi", "Random", "SMART", "SingleRandom"}
+
+        Public Sub Answer(ByVal device As String, ByVal address As BluetoothAddress, ByVal command As String)
+            File.AppendAllText(Path.Combine(device, "commands.txt"), command & Environment.NewLine)
+            Dim files As String = Path.Combine(device, "files")
+            Dim settings As String = Path.Combine(device, "settings.txt")
+            Dim name As String = command.Substring(command.IndexOf("-") + 1)
+            If command = "PPC:ReadFileList" Then
+                Dim names As String() = Array.ConvertAll(Directory.GetFiles(files), Function(f) Path.GetFileName(f))
+                Array.Sort(names, StringComparer.Ordinal)
+                Push(address, "ReadFileList.txt", System.Text.Encoding.Default.GetBytes(String.Join(Environment.NewLine, names) & Environment.NewLine))
+            ElseIf (command.StartsWith("PPC:Download-") OrElse command.StartsWith("PPC:DownloadSpc-")) AndAlso File.Exists(Path.Combine(files, name)) Then
+                Push(address, name, File.ReadAllBytes(Path.Combine(files, name)))
+            ElseIf command.StartsWith("PPC:DeleteFile-") AndAlso File.Exists(Path.Combine(files, name)) Then
+                File.Delete(Path.Combine(files, name))
+            ElseIf command = "PPC:ReadSettings" Then
+                Push(address, "ReadSettings.txt", File.ReadAllBytes(settings))
+            ElseIf command.StartsWith("PPC:Command-SendingType") Then
+                SetSetting(settings, 0, CStr(Array.IndexOf(SendingTypes, command.Substring(23))))
+            ElseIf command.StartsWith("PPC:Command-") AndAlso name.Contains(":") Then
+                Dim line As Integer = Array.IndexOf(SettingNames, name.Substring(0, name.IndexOf(":")))
+                If line >= 0 Then SetSetting(settings, line, name.Substring(name.IndexOf(":") + 1))
+            End If
+        End Sub
+
+        Private Sub SetSetting(ByVal settings As String, ByVal line As Integer, ByVal value As String)
+            Dim lines As String() = File.ReadAllLines(settings)
+            lines(line) = value
+            File.WriteAllLines(settings, lines)
+        End Sub
+
+        ''' <summary>Written beside the inbox, then moved in whole, so that no listener reads half a file.</summary>
+        Private Sub Push(ByVal sender As BluetoothAddress, ByVal name As String, ByVal content As Byte())
+            Dim inbox As String = Path.Combine(Path.Combine(Folder(), "inbox"), sender.ToString())
+            Dim pending As String = Path.Combine(Folder(), "pending-" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(inbox)
+            File.WriteAllBytes(pending, content)
+            File.Delete(Path.Combine(inbox, name))
+            File.Move(pending, Path.Combine(inbox, name))
+        End Sub
     End Module
 
     Public Class BluetoothAddress
@@ -79,8 +128,8 @@ Namespace Bluetooth.Net
 
     ''' <summary>
     ''' Pushes a file to the device that the Uri names. Out of range: a WebException. A device
-    ''' whose folder holds "refuse" answers Forbidden Or Final; any other stores the file in its
-    ''' received/ and answers OK Or Final.
+    ''' whose folder holds "refuse" answers Forbidden Or Final; the server takes PPC_cmd.txt as a
+    ''' command; any other stores the file in its received/. Both answer OK Or Final.
     ''' </summary>
     Public Class ObexWebRequest
         Inherits System.Net.WebRequest
@@ -125,6 +174,10 @@ Namespace Bluetooth.Net
             If File.Exists(Path.Combine(device, "refuse")) Then Return New ObexWebResponse(ObexStatusCode.Forbidden Or ObexStatusCode.Final)
 
             Dim name As String = Uri.UnescapeDataString(m_Uri.AbsolutePath).Substring(1)
+            If name = "PPC_cmd.txt" AndAlso Directory.Exists(Path.Combine(device, "files")) Then
+                Server.Answer(device, address, System.Text.Encoding.Default.GetString(m_Content).Trim())
+                Return New ObexWebResponse(ObexStatusCode.OK Or ObexStatusCode.Final)
+            End If
             Directory.CreateDirectory(Path.Combine(device, "received"))
             File.WriteAllBytes(Path.Combine(Path.Combine(device, "received"), name), m_Content)
             Return New ObexWebResponse(ObexStatusCode.OK Or ObexStatusCode.Final)

@@ -8,6 +8,7 @@ Imports TelneVo
 Friend Module Harness
     Public Const SettingsKey As String = "Software\DORLALIA Software Co\SelbeFen for PPC\Settings"
     Public Const RadioAddress As String = "00A0C6E1F2B3"
+    Public Const ServerAddress As String = "00A0C6F00D01"
 
     Public Air, Install, Inbox As String
 
@@ -21,6 +22,8 @@ Friend Module Harness
         CopyFolder(Path.Combine(Shipped, "air"), Air)
         CopyFolder(Path.Combine(Shipped, "Install"), Install)
         Directory.CreateDirectory(Inbox)
+        ' The program writes its command file into the current folder.
+        Environment.CurrentDirectory = root
         If Not withRadio Then File.Delete(Path.Combine(Air, "radio"))
         Environment.SetEnvironmentVariable("BLUETOOTH_AIR", Air)
         Registry.LocalMachine.DeleteSubKeyTree(SettingsKey, False)
@@ -45,6 +48,32 @@ Friend Module Harness
         Application.DoEvents()
         Return main
     End Function
+
+    ''' <summary>
+    ''' Connects as Connect does once the server accepts, which the licence stand-in never lets
+    ''' it: the listener started, the server's address set, the menus in the "Connected" state.
+    ''' </summary>
+    Public Function ConnectBehindLicence() As SelbeFen
+        Dim main As SelbeFen = StartMain()
+        main.mnuServerConnect.PerformClick()
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(SelbeFen).GetField("strMoRserverAddress", flags).SetValue(main, ServerAddress)
+        GetType(SelbeFen).GetMethod("MenuCmdsEnablePropery", flags).Invoke(main, New Object() {"Connected"})
+        Return main
+    End Function
+
+    Public Function ServerFile(ByVal name As String) As String
+        Return Path.Combine(Path.Combine(Path.Combine(Air, "devices"), ServerAddress), name)
+    End Function
+
+    ''' <summary>Pumps the forms' messages until the condition holds, for at most ten seconds.</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(10)
+        While Not condition() AndAlso DateTime.Now < deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
 
     Public Function OpenForm(Of T As Form)() As T
         For Each f As Form In Application.OpenForms
