@@ -50,7 +50,7 @@ Public Class Admin
             testReq.ReadFile(strRemoteCommand)
             testResp = CType(testReq.GetResponse(), ObexWebResponse)
             Select Case testResp.StatusCode
-                Case ObexStatusCode.Ok
+                Case ObexStatusCode.OK Or ObexStatusCode.Final
                     UpdateStatusBar("Command sent.")
                 Case Else
                     UpdateStatusBar("Command Not sent.")
@@ -280,12 +280,11 @@ Public Class Admin
             chkPersonalSend.Checked = CBool(settingsFile.ReadLine())
             chkLottery.Checked = CBool(settingsFile.ReadLine())
             chkCampaignSend.Checked = CBool(settingsFile.ReadLine())
-
+            UpdateStatusBar("New settings read!")
         Catch
             UpdateStatusBar("Error in reading!")
         Finally
             settingsFile.Close()
-            UpdateStatusBar("New settings read!")
         End Try
     End Sub
 

@@ -57,7 +57,7 @@ Public Class ClientTests
         WaitFor(Function() main.StatusBar1.Text = "Received file:ReadFileList.txt")
         Assert.Equal("Received file:ReadFileList.txt", main.StatusBar1.Text)
         Assert.Equal(New String() {"PPC:ReadFileList"}, File.ReadAllLines(ServerFile("commands.txt")))
-        Assert.Equal(New String() {"hours.txt", "prices.txt"}, File.ReadAllLines(Path.Combine(Inbox, "ReadFileList.txt")))
+        Assert.Equal(New String() {"ServerLog.txt", "hours.txt", "prices.txt"}, File.ReadAllLines(Path.Combine(Inbox, "ReadFileList.txt")))
     End Sub
 
     <Fact>

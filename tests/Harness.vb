@@ -75,6 +75,31 @@ Friend Module Harness
         End While
     End Sub
 
+    ''' <summary>Runs open, which shows a modal dialog, and hands the dialog to answer once it is up.</summary>
+    Public Sub Answer(ByVal open As Action, ByVal answer As Action(Of Form))
+        Dim timer As New Timer
+        timer.Interval = 100
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In New ArrayList(Application.OpenForms)
+                                       If f.Modal AndAlso f.Visible Then
+                                           timer.Stop()
+                                           answer(f)
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+    End Sub
+
+    ''' <summary>Clicks the dialog's button with this text.</summary>
+    Public Sub ClickButton(ByVal dialog As Form, ByVal text As String)
+        For Each c As Control In dialog.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then DirectCast(c, Button).PerformClick()
+        Next
+    End Sub
+
     Public Function OpenForm(Of T As Form)() As T
         For Each f As Form In Application.OpenForms
             If TypeOf f Is T Then Return DirectCast(f, T)
