@@ -6,7 +6,7 @@ set -eu
 cd "$(dirname "$0")"
 RUN="$PWD/run"
 dotnet build src/TelneVo.vbproj -nologo -v q >/dev/null
-mkdir -p "$RUN/inbox"
+mkdir -p "$RUN/inbox" "$RUN/home"
 [ -d "$RUN/air" ] || cp -r stubs/air "$RUN/air"
 [ -d "$RUN/install" ] || cp -r src/Install "$RUN/install"
 settings="$RUN/registry/LocalMachine/software/dorlalia software co/selbefen for ppc/settings"
@@ -19,7 +19,8 @@ if [ ! -f "$settings/values.xml" ]; then
 </values>
 XML
 fi
-export MONO_REGISTRY_PATH="$RUN/registry" MONO_IOMAP=all BLUETOOTH_AIR="$RUN/air"
+# The run's own home keeps Mono's file dialog to the run's folders.
+export MONO_REGISTRY_PATH="$RUN/registry" MONO_IOMAP=all BLUETOOTH_AIR="$RUN/air" HOME="$RUN/home"
 exe="$PWD/src/bin/Debug/net48/TelneVo.exe"
 cd "$RUN"   # the program writes its command file into the current folder
 if [ -n "${DISPLAY:-}" ]; then

@@ -18,13 +18,6 @@ Public Class AdminTests
         Return admin
     End Function
 
-    Private Shared Sub Press(ByVal button As Button)
-        ' A button is clicked on its own page, as a user sees it.
-        DirectCast(button.Parent.Parent, TabControl).SelectedTab = DirectCast(button.Parent, TabPage)
-        Application.DoEvents()
-        button.PerformClick()
-    End Sub
-
     Private Shared Function Commands() As String()
         If Not File.Exists(ServerFile("commands.txt")) Then Return New String() {}
         Return File.ReadAllLines(ServerFile("commands.txt"))

@@ -77,16 +77,18 @@ Friend Module Harness
 
     ''' <summary>Runs open, which shows a modal dialog, and hands the dialog to answer once it is up.</summary>
     Public Sub Answer(ByVal open As Action, ByVal answer As Action(Of Form))
+        Dim before As New ArrayList(Application.OpenForms)
         Dim timer As New Timer
         timer.Interval = 100
         AddHandler timer.Tick, Sub()
-                                   For Each f As Form In New ArrayList(Application.OpenForms)
-                                       If f.Modal AndAlso f.Visible Then
-                                           timer.Stop()
-                                           answer(f)
-                                           Exit For
-                                       End If
+                                   Dim dialog As Form = Nothing
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal AndAlso f.Visible AndAlso Not before.Contains(f) Then dialog = f
                                    Next
+                                   If dialog IsNot Nothing Then
+                                       timer.Stop()
+                                       answer(dialog)
+                                   End If
                                End Sub
         timer.Start()
         open()
@@ -98,6 +100,28 @@ Friend Module Harness
         For Each c As Control In dialog.Controls
             If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then DirectCast(c, Button).PerformClick()
         Next
+    End Sub
+
+    ''' <summary>Types the file's full path into a file dialog and opens it.</summary>
+    Public Sub ChooseFile(ByVal dialog As Form, ByVal file As String)
+        Dim name As Control = Nothing
+        For Each c As Control In dialog.Controls
+            If c.GetType() Is GetType(ComboBox) AndAlso (name Is Nothing OrElse c.Top < name.Top) Then name = c
+        Next
+        name.Text = file
+        ClickButton(dialog, "Open")
+    End Sub
+
+    ''' <summary>Clicks a button on its own page, as a user sees it.</summary>
+    Public Sub Press(ByVal button As Button)
+        If TypeOf button.Parent Is TabPage Then DirectCast(button.Parent.Parent, TabControl).SelectedTab = DirectCast(button.Parent, TabPage)
+        Application.DoEvents()
+        button.PerformClick()
+    End Sub
+
+    ''' <summary>Clicks a control that has no PerformClick, such as a link label.</summary>
+    Public Sub Click(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
     End Sub
 
     Public Function OpenForm(Of T As Form)() As T

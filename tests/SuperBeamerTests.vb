@@ -29,9 +29,9 @@ Public Class SuperBeamerTests
     End Function
 
     ''' <summary>Starts the server with the settings in milliseconds, as clsBT stores them.</summary>
-    Private Shared Function StartServer(ByVal sendingType As clsBT.eSendingType) As SuperBeamer
+    Private Shared Function StartServer(ByVal sendingType As clsBT.eSendingType, Optional ByVal discoverMs As Integer = 500) As SuperBeamer
         Settings().SetValue("Sending type", CInt(sendingType))
-        Settings().SetValue("DiscoverDevicesTimer", 500)
+        Settings().SetValue("DiscoverDevicesTimer", discoverMs)
         Settings().SetValue("SendingPause", 10)
         StartMain()
         Dim beamer As New SuperBeamer
@@ -192,7 +192,7 @@ Public Class SuperBeamerTests
     <Fact>
     Public Sub StopClearsTheListsAndCountsAndBackClosesWithTheServerStopped()
         NewWorld()
-        Dim beamer As SuperBeamer = StartServer(clsBT.eSendingType.SingleFile)
+        Dim beamer As SuperBeamer = StartServer(clsBT.eSendingType.SingleFile, 1500)
         WaitFor(Function() beamer.lblFilesNoTotal.Text = "3")
         Settle()
         beamer.mnuServerStop.PerformClick()
@@ -203,19 +203,20 @@ Public Class SuperBeamerTests
         Assert.Equal("0", beamer.lblNoTotalDev.Text)
         Assert.True(beamer.mnuServerStart.Enabled)
         Dim rounds As Integer = Rows("Log_DLOG.xml", 2)
-        Threading.Thread.Sleep(1000)
+        Threading.Thread.Sleep(2000)
         Assert.Equal(rounds, Rows("Log_DLOG.xml", 2))
 
         ' The phones that took the file are no longer remembered.
         beamer.mnuServerStart.PerformClick()
         WaitFor(Function() beamer.lblFilesNoTotal.Text = "6")
-        ' Back while the discoverer sleeps between rounds.
+        ' Back while the discoverer sleeps between rounds, once the round's senders are done.
         Dim sleeping As Reflection.FieldInfo = GetType(SuperBeamer).GetField("boolDiscoveringStateSleep", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         WaitFor(Function() CBool(sleeping.GetValue(beamer)))
+        Settle()
         beamer.mnuBack.PerformClick()
         Assert.True(beamer.IsDisposed)
         rounds = Rows("Log_DLOG.xml", 2)
-        Threading.Thread.Sleep(1000)
+        Threading.Thread.Sleep(2000)
         Assert.Equal(rounds, Rows("Log_DLOG.xml", 2))
     End Sub
 
