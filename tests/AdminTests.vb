@@ -104,8 +104,7 @@ Public Class AdminTests
         Assert.Equal(New String() {"PPC:DownloadSpc-ServerLog.txt"}, Commands())
         Assert.Equal(File.ReadAllText(ServerFile("files/ServerLog.txt")), File.ReadAllText(Path.Combine(Inbox, "ServerLog.txt")))
 
-        Dim upload As String = Path.Combine(Inbox, "offer.vcf")
-        File.WriteAllText(upload, "BEGIN:VCARD")
+        Dim upload As String = WriteOffer()
         admin.txtFileUpload.Text = upload
         Press(admin.btnUpload)
         Assert.Equal("File uploaded!", admin.StatusBar1.Text)

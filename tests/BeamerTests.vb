@@ -14,8 +14,7 @@ Public Class BeamerTests
     End Function
 
     Private Shared Function SelectFile(ByVal beamer As Beamer) As String
-        Dim offer As String = Path.Combine(Inbox, "offer.vcf")
-        File.WriteAllText(offer, "BEGIN:VCARD")
+        Dim offer As String = WriteOffer()
         Answer(Sub() Click(beamer.LinkLblSelectFile), Sub(dialog) ChooseFile(dialog, offer))
         Return offer
     End Function

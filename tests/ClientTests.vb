@@ -8,11 +8,6 @@ Public Class ClientTests
         CloseAll()
     End Sub
 
-    Private Shared Sub PushToThisMachine(ByVal sender As String, ByVal name As String)
-        Directory.CreateDirectory(Path.Combine(Path.Combine(Air, "inbox"), sender))
-        File.WriteAllText(Path.Combine(Path.Combine(Path.Combine(Air, "inbox"), sender), name), "note")
-    End Sub
-
     Private Shared Sub ShowList(ByVal main As SelbeFen, ByVal ParamArray names As String())
         File.WriteAllLines(Path.Combine(Inbox, "ReadFileList.txt"), names)
         main.mnuCmdRefreshFileList.PerformClick()
@@ -152,7 +147,7 @@ Public Class ClientTests
     Public Sub TheListenerWritesOnlyNamesThatStayInTheInbox()
         NewWorld()
         Dim main As SelbeFen = StartMain()
-        Dim check As Reflection.MethodInfo = GetType(SelbeFen).GetMethod("IsInboxRelativeName", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim check As Reflection.MethodInfo = GetType(SelbeFen).GetMethod("IsInboxRelativeName", Hidden)
         Assert.True(CBool(check.Invoke(main, New Object() {"docs/a.txt"})))
         Assert.False(CBool(check.Invoke(main, New Object() {""})))
         Assert.False(CBool(check.Invoke(main, New Object() {"/etc/a.txt"})))

@@ -9,6 +9,8 @@ Friend Module Harness
     Public Const SettingsKey As String = "Software\DORLALIA Software Co\SelbeFen for PPC\Settings"
     Public Const RadioAddress As String = "00A0C6E1F2B3"
     Public Const ServerAddress As String = "00A0C6F00D01"
+    ''' <summary>Reaches the forms' private members, where a test does what the licence never lets the program do.</summary>
+    Public Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
     Public Air, Install, Inbox As String
 
@@ -56,10 +58,22 @@ Friend Module Harness
     Public Function ConnectBehindLicence() As SelbeFen
         Dim main As SelbeFen = StartMain()
         main.mnuServerConnect.PerformClick()
-        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        GetType(SelbeFen).GetField("strMoRserverAddress", flags).SetValue(main, ServerAddress)
-        GetType(SelbeFen).GetMethod("MenuCmdsEnablePropery", flags).Invoke(main, New Object() {"Connected"})
+        GetType(SelbeFen).GetField("strMoRserverAddress", Hidden).SetValue(main, ServerAddress)
+        GetType(SelbeFen).GetMethod("MenuCmdsEnablePropery", Hidden).Invoke(main, New Object() {"Connected"})
         Return main
+    End Function
+
+    ''' <summary>A file that a device pushes to this machine: it waits in the air's inbox/SENDER/.</summary>
+    Public Sub PushToThisMachine(ByVal sender As String, ByVal name As String)
+        Directory.CreateDirectory(Path.Combine(Path.Combine(Air, "inbox"), sender))
+        File.WriteAllText(Path.Combine(Path.Combine(Path.Combine(Air, "inbox"), sender), name), "note")
+    End Sub
+
+    ''' <summary>A small file to send: offer.vcf in the inbox.</summary>
+    Public Function WriteOffer() As String
+        Dim offer As String = Path.Combine(Inbox, "offer.vcf")
+        File.WriteAllText(offer, "BEGIN:VCARD")
+        Return offer
     End Function
 
     Public Function ServerFile(ByVal name As String) As String
@@ -121,7 +135,7 @@ Friend Module Harness
 
     ''' <summary>Clicks a control that has no PerformClick, such as a link label.</summary>
     Public Sub Click(ByVal control As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
+        GetType(Control).GetMethod("OnClick", Hidden).Invoke(control, New Object() {EventArgs.Empty})
     End Sub
 
     Public Function OpenForm(Of T As Form)() As T

@@ -76,8 +76,7 @@ Public Class OptionsTests
         NewWorld()
         Dim received As String = Path.Combine(Inbox, "received")
         Directory.CreateDirectory(received)
-        Dim offer As String = Path.Combine(Inbox, "offer.vcf")
-        File.WriteAllText(offer, "BEGIN:VCARD")
+        Dim offer As String = WriteOffer()
         Dim welcome As String = Nothing
         Dim folder As String = Nothing
         WithOptions(StartMain(),
