@@ -667,6 +667,8 @@ Gogo:
         alActiveBTdevices.Clear()
         alForbiddenBTdevices.Clear()
         alNotActiveBTdevices.Clear()
+        lstActiveDevices.Items.Clear()
+        lstNotActiveDevices.Items.Clear()
         ' Counters return to zero because all three device lists were just cleared.
         lblNoActiveDev.Text = 0
         lblNoForbiddenDev.Text = 0

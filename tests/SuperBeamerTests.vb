@@ -199,6 +199,8 @@ Public Class SuperBeamerTests
         Assert.Equal("0", beamer.lblNoForbiddenDev.Text)
         Assert.Equal("0", beamer.lblNoNotActiveDev.Text)
         Assert.Equal("0", beamer.lblNoTotalDev.Text)
+        Assert.Empty(beamer.lstActiveDevices.Items)
+        Assert.Empty(beamer.lstNotActiveDevices.Items)
         Assert.True(beamer.mnuServerStart.Enabled)
         Dim rounds As Integer = Rows("Log_DLOG.xml", 2)
         Threading.Thread.Sleep(2000)
