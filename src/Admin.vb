@@ -30,7 +30,6 @@ Public Class Admin
         Dim testResp As ObexWebResponse = Nothing
 
         strRemoteCommand = "PPC_cmd.txt"
-        testReq = New ObexWebRequest(New Uri("obex://" & txtServerAddress.Text & "/" & strRemoteCommand))
         File.Delete(strRemoteCommand)
 
         ' The file holds the Default-encoded bytes of the command. The Unicode encoding given to
@@ -47,6 +46,7 @@ Public Class Admin
 
 
         Try
+            testReq = New ObexWebRequest(New Uri("obex://" & txtServerAddress.Text & "/" & strRemoteCommand))
             testReq.ReadFile(strRemoteCommand)
             testResp = CType(testReq.GetResponse(), ObexWebResponse)
             Select Case testResp.StatusCode
@@ -201,7 +201,6 @@ Public Class Admin
                 ' Something was selected, we'll assume it is a device in this case:
                 Me.txtServerAddress.Text = discoveryDialog.SelectedDevice.DeviceAddress.ToString()
             Case Else
-                Me.Close()
         End Select
     End Sub
 
@@ -209,7 +208,7 @@ Public Class Admin
         Dim openFD As New OpenFileDialog()
 
         With openFD
-            .Filter = "Phone Files (*.VCF;*.VCS;*.VMG;*.AMR;*.3GP)|*.VCF;*.VCS;*.VMG;*.AMR;*.3GP|Video Files (*.MPG;*.AVI;*.3GP)|*.MPG;*.AVI;*.3GP|Audio Files (*.MP3;*.MID;.WAV)|*.MP3;*.MID;.WAV|Image Files (*.BMP;*.JPG;*.GIF)|*.BMP;*.JPG;*.GIF|All files (*.*)|*.*"
+            .Filter = "Phone Files (*.VCF;*.VCS;*.VMG;*.AMR;*.3GP)|*.VCF;*.VCS;*.VMG;*.AMR;*.3GP|Video Files (*.MPG;*.AVI;*.3GP)|*.MPG;*.AVI;*.3GP|Audio Files (*.MP3;*.MID;*.WAV)|*.MP3;*.MID;*.WAV|Image Files (*.BMP;*.JPG;*.GIF)|*.BMP;*.JPG;*.GIF|All files (*.*)|*.*"
             .FilterIndex = 5
         End With
 
@@ -284,7 +283,7 @@ Public Class Admin
         Catch
             UpdateStatusBar("Error in reading!")
         Finally
-            settingsFile.Close()
+            If settingsFile IsNot Nothing Then settingsFile.Close()
         End Try
     End Sub
 

@@ -8,7 +8,7 @@ Public Class Options
             .Filter = "Phone Files (*.VCF;*.VCS;*.VMG;*.AMR;*.3GP)" & _
                    "|*.VCF;*.VCS;*.VMG;*.AMR;*.3GP|Video Files " & _
                    "(*.MPG;*.AVI;*.3GP)|*.MPG;*.AVI;*.3GP|Audio " & _
-                   "Files (*.MP3;*.MID;.WAV)|*.MP3;*.MID;.WAV|" & _
+                   "Files (*.MP3;*.MID;*.WAV)|*.MP3;*.MID;*.WAV|" & _
                    "Image Files (*.BMP;*.JPG;*.GIF)|*.BMP;*.JPG;*.GIF|" & _
                    "All files (*.*)|*.*"
             ' FilterIndex is 1-based, so 5 selects "All files".
@@ -92,8 +92,8 @@ Public Class Options
 
     Private Sub mnuOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOk.Click
         ' save settings
-        BTsettings.DiscoverDevicesTimer = CInt(nudDiscoverTimer.Value)
-        BTsettings.RememberDevicesTimer = CLng(nudRememberTimer.Value)
+        BTsettings.DiscoverDevicesTimer = CInt(nudDiscoverTimer.Value) * 1000
+        BTsettings.RememberDevicesTimer = CLng(nudRememberTimer.Value) * 60000
         BTsettings.WelcomeFile = txtWelcomeFile.Text
         ' The label mirrors TrackBar1 through ValueChanged. Both start at 10 in the designer, so
         ' the text still matches when loading leaves the value unchanged and no event fires.
@@ -108,6 +108,7 @@ Public Class Options
         BTsettings.ConnsReceiveMax = CShort(CInt(nudConnReceive.Value))
         BTsettings.ConnsSendMax = CShort(CInt(nudConnSend.Value))
         BTsettings.UniqueReceiving = chkReceiveUnique.Checked
+        BTsettings.DiscoverDelay = chkDiscoverDelay.Checked
         ' Empty text keeps the previous chat text. The box allows at most 12 characters.
         If txtChatText.Text.Length > 0 Then
             BTsettings.ChatText = txtChatText.Text

@@ -106,10 +106,8 @@ Public Class clsBT
     End Property
     Private Sub WritteDiscoverDevicesTimer(ByVal period As Integer)
         Dim R As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\DORLALIA Software Co\SelbeFen for PPC\Settings")
-        ' The registry holds the period times 1000. For example, 60 is stored as 60000, the same
-        ' units as the 60000 default. The field above keeps the unscaled value until it is read
-        ' again. A period above 2147483 overflows Integer and throws before anything is written.
-        R.SetValue("DiscoverDevicesTimer", period * 1000)
+        ' The period is in milliseconds, the units that the read and the 60000 default use.
+        R.SetValue("DiscoverDevicesTimer", period)
     End Sub
     ' --------------------------
     Private m_RememberDevicesTimer As Long
@@ -141,10 +139,8 @@ Public Class clsBT
     End Property
     Private Sub WritteRememberDevicesTimer(ByVal period As Long)
         Dim R As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\DORLALIA Software Co\SelbeFen for PPC\Settings")
-        ' The registry holds the period times 60000. For example, 60 is stored as 3600000, which
-        ' matches the default. Long arithmetic keeps this from overflowing Integer. The field
-        ' above keeps the unscaled value until it is read again.
-        R.SetValue("RememberDevicesTimer", period * 60000)
+        ' The period is in milliseconds, the units that the read and the 3600000 default use.
+        R.SetValue("RememberDevicesTimer", period)
     End Sub
     ' ----------------------
     Private m_WelcomeFile As String
@@ -583,7 +579,7 @@ Public Class clsBT
     End Sub
     ''' <summary>
     ''' InstallPath is not reread here, so it keeps the value loaded in New. Every other value comes
-    ''' fresh from the registry, so the two timers come back in their stored, scaled units.
+    ''' fresh from the registry.
     ''' </summary>
     Public Sub ReReadValues()
         m_InboxFolderPath = fReadInboxFolderPath()

@@ -42,6 +42,10 @@ Public Class AdminTests
                End Sub)
         Assert.Equal(ServerAddress, admin.txtServerAddress.Text)
 
+        ' Cancelling the search leaves Admin CTRL open.
+        Answer(Sub() Press(admin.btnFindServer), Sub(dialog) dialog.Close())
+        Assert.True(admin.Visible)
+
         admin.txtServerAddress.Text = ""
         Press(admin.btnOrdering)
         Assert.Equal("Server address not set!", admin.StatusBar1.Text)
@@ -91,6 +95,11 @@ Public Class AdminTests
     Public Sub ACommandToAServerOutOfRangeIsNotSent()
         Dim admin As Admin = OpenAdmin()
         Directory.Delete(ServerFile(""), True)
+        Press(admin.btnSendingType)
+        Assert.Equal("Command Not sent.", admin.StatusBar1.Text)
+
+        admin.StatusBar1.Text = ""
+        admin.txtServerAddress.Text = "bad address"
         Press(admin.btnSendingType)
         Assert.Equal("Command Not sent.", admin.StatusBar1.Text)
     End Sub
@@ -147,6 +156,13 @@ Public Class AdminTests
         Dim admin As Admin = OpenAdmin()
         File.WriteAllLines(Path.Combine(Inbox, "ReadSettings.txt"), New String() {"Multi", "60"})
         admin.mnuSettingsRefresh.PerformClick()
+        Assert.Equal("Error in reading!", admin.StatusBar1.Text)
+
+        ' The file is still being written.
+        admin.StatusBar1.Text = ""
+        Using held As New FileStream(Path.Combine(Inbox, "ReadSettings.txt"), FileMode.Open, FileAccess.Write, FileShare.None)
+            admin.mnuSettingsRefresh.PerformClick()
+        End Using
         Assert.Equal("Error in reading!", admin.StatusBar1.Text)
     End Sub
 End Class

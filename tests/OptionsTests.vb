@@ -28,8 +28,8 @@ Public Class OptionsTests
     Public Sub OpenShowsEverySettingAndTheOutboxFiles()
         NewWorld()
         Dim settings As New clsBT
-        settings.DiscoverDevicesTimer = 30
-        settings.RememberDevicesTimer = 10
+        settings.DiscoverDevicesTimer = 30000
+        settings.RememberDevicesTimer = 600000
         settings.QueryLength = TimeSpan.FromSeconds(12)
         settings.SendingType = clsBT.eSendingType.Random
         settings.ConnectionTimeout = 20
@@ -60,7 +60,7 @@ Public Class OptionsTests
     Public Sub AValueOutOfRangeLeavesTheLaterControlsAtTheirDefaults()
         NewWorld()
         Dim settings As New clsBT
-        settings.DiscoverDevicesTimer = 30
+        settings.DiscoverDevicesTimer = 30000
         settings.ConnsReceiveMax = 5
         settings.ChatText = "Hey"
         settings.SendingPause = 250
@@ -129,6 +129,7 @@ Public Class OptionsTests
                         o.nudConnReceive.Value = 1
                         o.nudConnSend.Value = 2
                         o.chkReceiveUnique.Checked = True
+                        o.chkDiscoverDelay.Checked = True
                         o.txtChatText.Text = "Hey"
                         o.nudSendingPause.Value = 300
                         o.mnuOk.PerformClick()
@@ -142,6 +143,7 @@ Public Class OptionsTests
         Assert.Equal(1S, settings.ConnsReceiveMax)
         Assert.Equal(2S, settings.ConnsSendMax)
         Assert.True(settings.UniqueReceiving)
+        Assert.True(settings.DiscoverDelay)
         Assert.Equal(300, settings.SendingPause)
 
         ' The main window has read the new chat text.

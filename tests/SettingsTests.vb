@@ -9,8 +9,8 @@ Public Class SettingsTests
         Dim written As New clsBT
         written.InboxFolderPath = "/data/inbox"
         written.OutboxFolderPath = "/data/outbox"
-        written.DiscoverDevicesTimer = 30
-        written.RememberDevicesTimer = 10
+        written.DiscoverDevicesTimer = 30000
+        written.RememberDevicesTimer = 600000
         written.WelcomeFile = "/data/outbox/hello.jpg"
         written.QueryLength = TimeSpan.FromSeconds(12)
         written.SendingType = clsBT.eSendingType.SingleRandom
@@ -27,7 +27,6 @@ Public Class SettingsTests
         Dim read As New clsBT
         Assert.Equal("/data/inbox", read.InboxFolderPath)
         Assert.Equal("/data/outbox", read.OutboxFolderPath)
-        ' The timers are written in seconds and minutes and stored in milliseconds.
         Assert.Equal(30000, read.DiscoverDevicesTimer)
         Assert.Equal(600000L, read.RememberDevicesTimer)
         Assert.Equal("/data/outbox/hello.jpg", read.WelcomeFile)
@@ -66,6 +65,12 @@ Public Class SettingsTests
         Assert.Equal(5S, settings.ConnsSendMax)
         Assert.Equal(0S, settings.ConnsReceiveMax)
         Assert.Equal("", settings.ServerAddress)
+
+        ' A timer read and written back keeps its value.
+        settings.DiscoverDevicesTimer = settings.DiscoverDevicesTimer
+        settings.RememberDevicesTimer = settings.RememberDevicesTimer
+        Assert.Equal(60000, New clsBT().DiscoverDevicesTimer)
+        Assert.Equal(3600000L, New clsBT().RememberDevicesTimer)
     End Sub
 
     <Fact>
