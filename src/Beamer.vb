@@ -17,6 +17,7 @@ Public Class Beamer
     Private strFileToSend As String
 
     Private thrSending As Thread
+    Private alSendingThreads As New ArrayList
     ''' <summary>
     ''' Lets worker threads route log lines onto the UI thread.
     ''' </summary>
@@ -44,10 +45,12 @@ Public Class Beamer
 
 #Region "Private Methods"
     Private Sub ExitCleanout()
-        ' Keeps cleanup going when no send has started and thrSending is Nothing.
+        ' Keeps cleanup going when a step fails.
         On Error Resume Next
-        ' Only the most recently started sending thread is held, so only that one is aborted.
-        thrSending.Abort()
+        ' Every sending thread started from this form is aborted.
+        For Each thrSender As Thread In alSendingThreads
+            thrSender.Abort()
+        Next
         thrSending = Nothing
         bc = Nothing
         br = Nothing
@@ -114,6 +117,7 @@ Public Class Beamer
                             ' back to build the URI.
                             thrSending.Name = CType(cbDevices.Items(i), BluetoothDeviceInfo).DeviceAddress.ToString
                             thrSending.Start()
+                            alSendingThreads.Add(thrSending)
                             ' Staggers connection starts by SendingPause milliseconds each.
                             Thread.Sleep(btSettings.SendingPause)
                         Next
@@ -123,6 +127,7 @@ Public Class Beamer
                             thrSending = New Thread(AddressOf BtObexSending)
                             thrSending.Name = CType(cbDevices.Items(i), BluetoothDeviceInfo).DeviceAddress.ToString
                             thrSending.Start()
+                            alSendingThreads.Add(thrSending)
                             Thread.Sleep(btSettings.SendingPause)
                         Next
                     End If
@@ -133,6 +138,7 @@ Public Class Beamer
                     ' source.
                     thrSending.Name = bdi(cbDevices.SelectedIndex).DeviceAddress.ToString
                     thrSending.Start()
+                    alSendingThreads.Add(thrSending)
                 End If
             End If
         Catch ex As Exception
@@ -157,6 +163,8 @@ Public Class Beamer
             myObexResponse.Close()
             AddToList("Send to:" & Thread.CurrentThread.Name & "-File:" & Path.GetFileName(strFileToSend), myObexResponse.StatusCode)
 
+        Catch ex As ThreadAbortException
+            ' Aborted as the form closes, so nothing is added to its list.
         Catch ex As Exception
             AddToList("Error!", ObexStatusCode.InternalServerError)
         End Try

@@ -19,6 +19,8 @@ Public Class RSSI
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
             Me.lvwDevRSSI.Items.Clear()
+            ' The devices go with their rows, so a failed discovery leaves nothing to read.
+            Me.bdi = Nothing
 
             ' Discovery blocks the UI thread, so this four-second inquiry also bounds how long the
             ' form stays unresponsive.
@@ -78,7 +80,7 @@ Public Class RSSI
         For intCount = 0 To Me.bdi.Length - 1
             Try
                 Me.iRSSI = Me.bdi(intCount).Rssi()
-                If 128 >= Me.iRSSI >= -128 Then
+                If 128 >= Me.iRSSI And Me.iRSSI >= -128 Then
                     ' Sub-item 2 is the signal column, after name and address.
                     Me.lvwDevRSSI.Items.Item(intCount).SubItems.Item(2).Text = Me.bdi(intCount).Rssi
                 Else
@@ -96,7 +98,7 @@ Public Class RSSI
     End Sub
 
     Private Sub mnuReadRssi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReadRssi.Click
-        ' bdi stays Nothing until the first discovery succeeds.
+        ' bdi is Nothing until a discovery succeeds.
         If Me.bdi Is Nothing Then Exit Sub
 
         ReadAllRSSI()

@@ -143,6 +143,9 @@ Public Class SelbeFen
         Dim myreader As System.IO.StreamWriter
 
         Cursor.Current = Cursors.WaitCursor
+        ' A listener that an earlier Connect started is stopped first.
+        If thrListener IsNot Nothing Then thrListener.Abort()
+        If btListener IsNot Nothing Then btListener.Stop()
         ' The listener starts before discovery so that files the server pushes back, such as
         ' ReadFileList.txt, are saved into the inbox.
         btListener = New ObexListener(ObexTransport.Bluetooth)
@@ -373,7 +376,7 @@ Public Class SelbeFen
             Loop Until (line Is Nothing)
         Catch
         Finally
-            objReader.Close()
+            If objReader IsNot Nothing Then objReader.Close()
         End Try
 
         lstFileList.EndUpdate()

@@ -25,17 +25,21 @@ Public Class SuperBeamer
     Dim thrListener As Thread 'Listener for receiving
     Dim thrDiscovering As Thread 'device discoverer
     ''' <summary>
-    ''' Holds only the most recently started sender thread.
+    ''' Holds the most recently started sender thread. alSendingThreads holds every sender that is
+    ''' still running.
     ''' </summary>
     Dim thrSending As Thread 'sending
+    Dim alSendingThreads As ArrayList = ArrayList.Synchronized(New ArrayList)
+    Dim oSendLock As New Object
     Private BTsettings As New clsBT
     ''' <summary>
     ''' Active devices are queued for sending. Not-active devices are skipped until tRememberDevices
-    ''' clears them, and forbidden devices have refused once.
+    ''' clears them, and forbidden devices have refused once. The sender threads change them at the
+    ''' same time, so they are synchronized.
     ''' </summary>
-    Dim alActiveBTdevices As New ArrayList
-    Dim alNotActiveBTdevices As New ArrayList
-    Dim alForbiddenBTdevices As New ArrayList
+    Dim alActiveBTdevices As ArrayList = ArrayList.Synchronized(New ArrayList)
+    Dim alNotActiveBTdevices As ArrayList = ArrayList.Synchronized(New ArrayList)
+    Dim alForbiddenBTdevices As ArrayList = ArrayList.Synchronized(New ArrayList)
     Dim strAppPath As String
     Enum eBTStatus As Short
         NotConnected
@@ -119,27 +123,30 @@ Public Class SuperBeamer
                 End Try
 
                 If alActiveBTdevices.Count = 0 Then Exit Try
-' Jumping back here restarts the For from index 0 whenever every send slot is busy. Each
-' one-second wait also adds one to the discover countdown label.
-Gogo:
-                For i As Integer = 0 To alActiveBTdevices.Count - 1
-                    If BTConnections.Send.Open >= BTConnections.Send.Max Then
+                ' Each device active when the round starts gets one sender, even as the senders
+                ' remove devices from the list. While every send slot is busy the round waits, and
+                ' each one-second wait also adds one to the discover countdown label.
+                Dim aRoundDevices() As Object = alActiveBTdevices.ToArray()
+                For i As Integer = 0 To aRoundDevices.Length - 1
+                    While BTConnections.Send.Open >= BTConnections.Send.Max
                         Thread.Sleep(1000)
                         UpdateLblTdiscover()
-                        GoTo Gogo
-                    End If
+                    End While
                     Try
                         Dim strAddress As String
-                        strAddress = CType(alActiveBTdevices.Item(i), BluetoothDeviceInfo).DeviceAddress.ToString
+                        strAddress = CType(aRoundDevices(i), BluetoothDeviceInfo).DeviceAddress.ToString
                         thrSending = New Thread(AddressOf BtRadioServerWelcomeSending)
                         ' The thread name carries the device address, and the sender parses it
                         ' back with BluetoothAddress.Parse, so it must stay a valid address
                         ' string.
                         thrSending.Name = strAddress
                         thrSending.Start()
+                        alSendingThreads.Add(thrSending)
                         ' Incremented only after Start returns. The sender's Finally block
                         ' decrements it, so every started thread releases exactly one slot.
-                        BTConnections.Send.Open += 1
+                        SyncLock oSendLock
+                            BTConnections.Send.Open += 1
+                        End SyncLock
                         UpdateLblSOconns(BTConnections.Send.Open)
                         Thread.Sleep(BTsettings.SendingPause)
                     Catch ex As Exception
@@ -147,6 +154,8 @@ Gogo:
                     End Try
                 Next
 
+            Catch ex As ThreadAbortException
+                ' Aborted by Stop or closing, which is no failed discovery.
             Catch ex As Exception
                 AddToList("Error in devices discover!", ObexStatusCode.NoContent)
                 AddToLog(eBTStatus.Searching, "Error in devices discover!", "")
@@ -335,10 +344,8 @@ Gogo:
                     Dim fi As FileInfo
 
                     For Each fi In Finfo
-                        ' Compares the whole attribute value, so only files whose attributes are
-                        ' exactly Hidden are skipped. A hidden file with any other flag set is
-                        ' still sent.
-                        If fi.Attributes <> FileAttributes.Hidden Then
+                        ' Hidden files are skipped, whatever other flags they have.
+                        If (fi.Attributes And FileAttributes.Hidden) <> FileAttributes.Hidden Then
                             Dim uri As New Uri("obex://" & Thread.CurrentThread.Name & "/" & fi.Name)
                             Dim request As New ObexWebRequest(uri)
                             Dim response As ObexWebResponse
@@ -429,6 +436,7 @@ Gogo:
                     AddToLog(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(BTsettings.WelcomeFile) & " = " & response2.StatusCode.ToString)
                     AddToXMLrs(4, bdiRemote.DeviceAddress.ToString, Path.GetFileName(BTsettings.WelcomeFile), request2.ContentLength, response2.StatusCode, "server singlerandom file")
                     StatusCounter(eBTStatus.Sending, request2.ContentLength, response2.StatusCode)
+                    response2.Close()
 
                     Dim strFiles() As String = Directory.GetFiles(BTsettings.OutboxFolderPath)
                     If strFiles.Length = 0 Then
@@ -484,6 +492,8 @@ Gogo:
                 Case clsBT.eSendingType.Smart
             End Select
 
+        Catch ex As ThreadAbortException
+            ' Aborted by Stop or closing, which is no failed send.
         Catch ex As Exception
             ' bdiRemote is Nothing when the thread name failed to parse. Otherwise an exception is
             ' handled like a refusal, with the same two-attempt rule.
@@ -509,10 +519,17 @@ Gogo:
         Finally
             ' Always runs, so the send slot taken in BtDeviceDiscover is released even when
             ' sending throws.
-            BTConnections.Send.Open -= 1
-            UpdateLblSOconns(BTConnections.Send.Open)
-            RefreshDevicesList()
-            StatusChanged(eBTStatus.Connected)
+            SyncLock oSendLock
+                BTConnections.Send.Open -= 1
+            End SyncLock
+            alSendingThreads.Remove(Thread.CurrentThread)
+            ' A sender aborted as the form closes may find it gone, so a failed update is dropped.
+            Try
+                UpdateLblSOconns(BTConnections.Send.Open)
+                RefreshDevicesList()
+                StatusChanged(eBTStatus.Connected)
+            Catch ex As Exception
+            End Try
         End Try
 
     End Sub
@@ -562,7 +579,9 @@ Gogo:
         thrListener = Nothing
         btListener = Nothing
         thrDiscovering.Abort()
-        thrSending.Abort()
+        For Each thrSender As Thread In alSendingThreads.ToArray()
+            thrSender.Abort()
+        Next
         thrDiscovering = Nothing
         thrSending = Nothing
         bc = Nothing
@@ -660,7 +679,9 @@ Gogo:
         tRememberDevices.Enabled = False
 
         thrDiscovering.Abort()
-        thrSending.Abort()
+        For Each thrSender As Thread In alSendingThreads.ToArray()
+            thrSender.Abort()
+        Next
 
         mnuServerStart.Enabled = True
         mnuServerStop.Enabled = False
@@ -708,22 +729,24 @@ Gogo:
         'Log StatusID, DeviceID (Adr), DateTime, FileName, FileSize, Message
         Dim xm As New XmlDocument
         ' The file must already exist with a NewDataSet root element, or Load or the cast throws
-        ' to the caller. Each call reads and rewrites the whole file.
-        xm.Load(String.Concat(strAppPath, "\Log_RSLOG.xml"))
-        Dim xnew As XmlElement = Nothing
-        Dim xParent As XmlElement = DirectCast(xm.SelectSingleNode("NewDataSet"), XmlElement)
-        xnew = DirectCast(xParent.AppendChild(xm.CreateElement("Table")), XmlElement)
-        ' The "o" format keeps fractional seconds and the time zone offset.
-        Me.InsertTextNode(xm, xnew, "DateTime", DateTime.Now.ToString("o"))
-        InsertTextNode(xm, xnew, "StatusID", RadioStatus)
-        InsertTextNode(xm, xnew, "DeviceID", Device)
-        InsertTextNode(xm, xnew, "FileName", FileName)
-        InsertTextNode(xm, xnew, "FileSize", FileSize)
-        InsertTextNode(xm, xnew, "Message", msg)
-        InsertTextNode(xm, xnew, "ObexStatus", oObexStatus)
-        ' Needs br set, so XML logging works only after the radio was found.
-        InsertTextNode(xm, xnew, "BtRadioName", br.Name)
-        xm.Save(String.Concat(strAppPath, "\Log_RSLOG.xml"))
+        ' to the caller. Each call reads and rewrites the whole file, one call at a time.
+        SyncLock oSendLock
+            xm.Load(String.Concat(strAppPath, "\Log_RSLOG.xml"))
+            Dim xnew As XmlElement = Nothing
+            Dim xParent As XmlElement = DirectCast(xm.SelectSingleNode("NewDataSet"), XmlElement)
+            xnew = DirectCast(xParent.AppendChild(xm.CreateElement("Table")), XmlElement)
+            ' The "o" format keeps fractional seconds and the time zone offset.
+            Me.InsertTextNode(xm, xnew, "DateTime", DateTime.Now.ToString("o"))
+            InsertTextNode(xm, xnew, "StatusID", RadioStatus)
+            InsertTextNode(xm, xnew, "DeviceID", Device)
+            InsertTextNode(xm, xnew, "FileName", FileName)
+            InsertTextNode(xm, xnew, "FileSize", FileSize)
+            InsertTextNode(xm, xnew, "Message", msg)
+            InsertTextNode(xm, xnew, "ObexStatus", oObexStatus)
+            ' Needs br set, so XML logging works only after the radio was found.
+            InsertTextNode(xm, xnew, "BtRadioName", br.Name)
+            xm.Save(String.Concat(strAppPath, "\Log_RSLOG.xml"))
+        End SyncLock
     End Sub
 
     Private Sub AddToXMLd(ByVal RadioStatus As Integer, ByVal DevFound As Integer, ByVal DevActive As Integer, ByVal DevInactive As Integer, ByVal Success As Boolean, Optional ByVal msg As String = "")

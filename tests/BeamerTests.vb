@@ -102,5 +102,11 @@ Public Class BeamerTests
         locator.mnuReadRssi.PerformClick()
         Assert.Equal("-50", first.SubItems(2).Text)
         Assert.Equal("no", locator.lvwDevRSSI.Items(1).SubItems(2).Text)
+
+        ' A discovery that fails leaves no devices to read.
+        File.Delete(Path.Combine(Air, "radio"))
+        locator.btnDiscover.PerformClick()
+        locator.mnuReadRssi.PerformClick()
+        Assert.Empty(locator.lvwDevRSSI.Items)
     End Sub
 End Class

@@ -72,6 +72,12 @@ Public Class ClientTests
         Assert.Equal(2, main.lstFileList.Items.Count)
         Assert.Equal("prices.txt", main.lstFileList.Items(1))
 
+        ' The list is still being written.
+        Using held As New FileStream(Path.Combine(Inbox, "ReadFileList.txt"), FileMode.Open, FileAccess.Write, FileShare.None)
+            main.mnuCmdRefreshFileList.PerformClick()
+        End Using
+        Assert.Equal(0, main.lstFileList.Items.Count)
+
         File.Delete(Path.Combine(Inbox, "ReadFileList.txt"))
         main.mnuCmdRefreshFileList.PerformClick()
         Assert.Equal(0, main.lstFileList.Items.Count)

@@ -162,6 +162,21 @@ Public Class SuperBeamerTests
     End Sub
 
     <Fact>
+    Public Sub ARoundSendsOnceToEachPhoneWhileItWaitsForFreeSendSlots()
+        NewWorld()
+        For i As Integer = 1 To 6
+            Directory.CreateDirectory(Path.Combine(Air, "devices/00A0C600000" & i))
+        Next
+        Settings().SetValue("Connections send max", 3)
+        Dim beamer As SuperBeamer = StartServer(clsBT.eSendingType.SingleFile, 1000)
+        WaitFor(Function() beamer.lblNoNotActiveDev.Text = "10")
+        Settle()
+        Assert.Equal("9", beamer.lblFilesNoTotal.Text)
+        Assert.Equal(10, Rows("Log_RSLOG.xml", 4))
+        Assert.False(File.Exists(Path.Combine(Install, "ErrorLog.txt")))
+    End Sub
+
+    <Fact>
     Public Sub ReceivingWritesPushedFilesWithTheirUniquePrefix()
         NewWorld()
         Settings().SetValue("Connections receive max", 1)
