@@ -106,8 +106,7 @@ Public Class SuperBeamer
 
                 AddToList("Done, " & bdi.Length & " Devices found. Total: " & iDevicesDiscoveredTotal, ObexStatusCode.NoContent)
                 AddToLog(eBTStatus.Searching, "Devices found.: ", bdi.Length & "  Total: " & iDevicesDiscoveredTotal)
-                ' Discovery records use status ID 2. Receive records use 3 and send records use 4.
-                AddToXMLd(2, bdi.Length, alActiveBTdevices.Count, alNotActiveBTdevices.Count, True, "server")
+                AddToXMLd(eBTStatus.Searching, bdi.Length, alActiveBTdevices.Count, alNotActiveBTdevices.Count, True, "server")
                 StatusChanged(eBTStatus.Connected)
                 RefreshDevicesList()
 
@@ -161,7 +160,7 @@ Public Class SuperBeamer
                 AddToLog(eBTStatus.Searching, "Error in devices discover!", "")
 
                 ' A failed discovery is recorded with zero counts and Success false.
-                AddToXMLd(2, 0, 0, 0, False, "server")
+                AddToXMLd(eBTStatus.Searching, 0, 0, 0, False, "server")
                 StatusChanged(eBTStatus.Connected)
                 ExLogger("SuperBeamer_BtDeviceDiscover", Err, ex)
             Finally
@@ -249,7 +248,7 @@ Public Class SuperBeamer
     Public Sub DealWithRequest()
         While btListener.IsListening
             Dim ber As BluetoothEndPoint
-            Dim Strt As String
+            Dim strFileName As String
             Dim objContext As ObexListenerContext
             Dim myRequest As ObexListenerRequest
             ' A failure on one request is dropped and the loop waits for the next one. It exits
@@ -261,18 +260,18 @@ Public Class SuperBeamer
 
                 ' Leading slashes are trimmed and any directory part is dropped, so the file
                 ' always lands directly in the inbox folder.
-                Strt = Path.GetFileName(myRequest.RawUrl2.TrimStart(New Char() {"/"c}))
+                strFileName = Path.GetFileName(myRequest.RawUrl2.TrimStart(New Char() {"/"c}))
                 If BTsettings.UniqueReceiving Then
                     ' Prefixes twelve timestamp digits and an underscore to the name. Two files
                     ' with the same name received within the same second still get the same path.
-                    Strt = Strt.Insert(0, DateTime.Now.ToString("yyMMddHHmmss") & "_")
+                    strFileName = strFileName.Insert(0, DateTime.Now.ToString("yyMMddHHmmss") & "_")
                 End If
-                myRequest.WriteFile(BTsettings.InboxFolderPath & "\" & Strt)
+                myRequest.WriteFile(BTsettings.InboxFolderPath & "\" & strFileName)
 
-                AddToList("Received: " & ber.Address.ToString & " - Name:" & Strt, ObexStatusCode.NoContent)
-                AddToLog(eBTStatus.Receiving, ber.Address.ToString, Strt & " = OK")
+                AddToList("Received: " & ber.Address.ToString & " - Name:" & strFileName, ObexStatusCode.NoContent)
+                AddToLog(eBTStatus.Receiving, ber.Address.ToString, strFileName & " = OK")
 
-                AddToXMLrs(3, ber.Address.ToString, Strt, myRequest.ContentLength64, ObexStatusCode.Accepted, "receiving")
+                AddToXMLrs(eBTStatus.Receiving, ber.Address.ToString, strFileName, myRequest.ContentLength64, ObexStatusCode.Accepted, "receiving")
 
             Catch ex As Exception
             End Try
@@ -333,7 +332,7 @@ Public Class SuperBeamer
                     If response.StatusCode <> (ObexStatusCode.Forbidden Or ObexStatusCode.Final) Or (response.StatusCode = (ObexStatusCode.Forbidden Or ObexStatusCode.Final) And boolIgnoreForbidden = False) Then
                         AddToList("Send to:" & bdiRemote.DeviceName.ToString & "-" & Path.GetFileName(BTsettings.WelcomeFile), response.StatusCode)
                         AddToLog(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(BTsettings.WelcomeFile) & " = " & response.StatusCode.ToString)
-                        AddToXMLrs(4, bdiRemote.DeviceAddress.ToString, Path.GetFileName(BTsettings.WelcomeFile), request.ContentLength, response.StatusCode, "server single file")
+                        AddToXMLrs(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(BTsettings.WelcomeFile), request.ContentLength, response.StatusCode, "server single file")
                         StatusCounter(eBTStatus.Sending, request.ContentLength, response.StatusCode)
                     End If
                     response.Close()
@@ -355,7 +354,7 @@ Public Class SuperBeamer
 
                             AddToList("Send to:" & bdiRemote.DeviceName.ToString & "-" & fi.Name, response.StatusCode)
                             AddToLog(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, fi.Name & " = " & response.StatusCode.ToString)
-                            AddToXMLrs(4, bdiRemote.DeviceAddress.ToString, fi.Name, request.ContentLength, response.StatusCode, "server multi file")
+                            AddToXMLrs(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, fi.Name, request.ContentLength, response.StatusCode, "server multi file")
                             StatusCounter(eBTStatus.Sending, request.ContentLength, response.StatusCode)
 
                             response.Close()
@@ -415,7 +414,7 @@ Public Class SuperBeamer
                     If response.StatusCode <> (ObexStatusCode.Forbidden Or ObexStatusCode.Final) Or (response.StatusCode = (ObexStatusCode.Forbidden Or ObexStatusCode.Final) And boolIgnoreForbidden = False) Then
                         AddToList("Send to:" & bdiRemote.DeviceName.ToString & "-" & Path.GetFileName(strFiles(i)), response.StatusCode)
                         AddToLog(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(strFiles(i)) & " = " & response.StatusCode.ToString)
-                        AddToXMLrs(4, bdiRemote.DeviceAddress.ToString, Path.GetFileName(strFiles(i)), request.ContentLength, response.StatusCode, "server multi file")
+                        AddToXMLrs(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(strFiles(i)), request.ContentLength, response.StatusCode, "server multi file")
                         StatusCounter(eBTStatus.Sending, request.ContentLength, response.StatusCode)
 
                     End If
@@ -434,7 +433,7 @@ Public Class SuperBeamer
 
                     AddToList("Send to:" & bdiRemote.DeviceName.ToString & "-" & Path.GetFileName(BTsettings.WelcomeFile), response2.StatusCode)
                     AddToLog(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(BTsettings.WelcomeFile) & " = " & response2.StatusCode.ToString)
-                    AddToXMLrs(4, bdiRemote.DeviceAddress.ToString, Path.GetFileName(BTsettings.WelcomeFile), request2.ContentLength, response2.StatusCode, "server singlerandom file")
+                    AddToXMLrs(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(BTsettings.WelcomeFile), request2.ContentLength, response2.StatusCode, "server singlerandom file")
                     StatusCounter(eBTStatus.Sending, request2.ContentLength, response2.StatusCode)
                     response2.Close()
 
@@ -482,7 +481,7 @@ Public Class SuperBeamer
                     If response2.StatusCode <> (ObexStatusCode.Forbidden Or ObexStatusCode.Final) Or (response2.StatusCode = (ObexStatusCode.Forbidden Or ObexStatusCode.Final) And boolIgnoreForbidden = False) Then
                         AddToList("Send to:" & bdiRemote.DeviceName.ToString & "-" & Path.GetFileName(strFiles(i)), response2.StatusCode)
                         AddToLog(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(strFiles(i)) & " = " & response2.StatusCode.ToString)
-                        AddToXMLrs(4, bdiRemote.DeviceAddress.ToString, Path.GetFileName(strFiles(i)), request2.ContentLength, response2.StatusCode, "server singlerandom file")
+                        AddToXMLrs(eBTStatus.Sending, bdiRemote.DeviceAddress.ToString, Path.GetFileName(strFiles(i)), request2.ContentLength, response2.StatusCode, "server singlerandom file")
                         StatusCounter(eBTStatus.Sending, request2.ContentLength, response2.StatusCode)
 
                     End If
@@ -514,7 +513,7 @@ Public Class SuperBeamer
             StatusCounter(eBTStatus.Sending, 0, ObexStatusCode.InternalServerError)
             AddToList("Error sending.", ObexStatusCode.NoContent)
             AddToLog(eBTStatus.Sending, "Error sending.", ObexStatusCode.BadRequest.ToString)
-            AddToXMLrs(4, "", "", 0, ObexStatusCode.BadRequest, "server error sending")
+            AddToXMLrs(eBTStatus.Sending, "", "", 0, ObexStatusCode.BadRequest, "server error sending")
             ExLogger("SuperBeamer_BtRadioServerWelcomeSending", Err, ex)
         Finally
             ' Always runs, so the send slot taken in BtDeviceDiscover is released even when
@@ -708,9 +707,9 @@ Public Class SuperBeamer
             ' NoContent marks a plain message, so no status suffix is added.
             If status = ObexStatusCode.NoContent Then
                 ' Newest entries go on top.
-                lstLog.Items.Insert(0, (message))
+                lstLog.Items.Insert(0, message)
             Else
-                lstLog.Items.Insert(0, (message & "-" & status.ToString))
+                lstLog.Items.Insert(0, message & "-" & status.ToString)
             End If
         End If
     End Sub
@@ -720,7 +719,7 @@ Public Class SuperBeamer
         ' Appends one line per call. Any failure here is ignored so logging never stops the
         ' caller.
         Dim w As StreamWriter = File.AppendText(strLogPath)
-        w.WriteLine((String.Concat(CStr(DateTime.Now), ": ", servicetype.ToString, ", ", strText1, ", ", strText2)))
+        w.WriteLine(String.Concat(CStr(DateTime.Now), ": ", servicetype.ToString, ", ", strText1, ", ", strText2))
         w.Flush()
         w.Close()
     End Sub
@@ -732,9 +731,8 @@ Public Class SuperBeamer
         ' to the caller. Each call reads and rewrites the whole file, one call at a time.
         SyncLock oSendLock
             xm.Load(String.Concat(strAppPath, "\Log_RSLOG.xml"))
-            Dim xnew As XmlElement = Nothing
             Dim xParent As XmlElement = DirectCast(xm.SelectSingleNode("NewDataSet"), XmlElement)
-            xnew = DirectCast(xParent.AppendChild(xm.CreateElement("Table")), XmlElement)
+            Dim xnew As XmlElement = DirectCast(xParent.AppendChild(xm.CreateElement("Table")), XmlElement)
             ' The "o" format keeps fractional seconds and the time zone offset.
             Me.InsertTextNode(xm, xnew, "DateTime", DateTime.Now.ToString("o"))
             InsertTextNode(xm, xnew, "StatusID", RadioStatus)
@@ -753,9 +751,8 @@ Public Class SuperBeamer
         'Log StatusID, DevFound, DevActive, DevInactive, DateTime, Message
         Dim xm As New XmlDocument
         xm.Load(strAppPath & "\Log_DLOG.xml")
-        Dim xnew As XmlElement = Nothing
         Dim xParent As XmlElement = DirectCast(xm.SelectSingleNode("NewDataSet"), XmlElement)
-        xnew = DirectCast(xParent.AppendChild(xm.CreateElement("Table")), XmlElement)
+        Dim xnew As XmlElement = DirectCast(xParent.AppendChild(xm.CreateElement("Table")), XmlElement)
         Me.InsertTextNode(xm, xnew, "DateTime", DateTime.Now.ToString("o"))
         InsertTextNode(xm, xnew, "StatusID", RadioStatus)
         InsertTextNode(xm, xnew, "DevFound", DevFound)
@@ -770,10 +767,10 @@ Public Class SuperBeamer
     End Sub
 
     Private Function InsertTextNode(ByVal xDoc As XmlDocument, ByVal xNode As XmlNode, ByVal strTag As String, ByVal strText As String) As XmlElement
-        Dim xParent As XmlNode = xDoc.CreateElement(strTag)
+        Dim xParent As XmlElement = xDoc.CreateElement(strTag)
         xParent.AppendChild(xDoc.CreateTextNode(strText))
         xNode.AppendChild(xParent)
-        Return DirectCast(xParent, XmlElement)
+        Return xParent
     End Function
 
 #End Region
