@@ -25,7 +25,7 @@ Public Class Admin
         UpdateStatusBar("...")
 
         Dim strRemoteCommand As String, objFileWriter As BinaryWriter
-        Dim byteArrayOfTimeLocal() As Byte
+        Dim byteArrayOfCommand() As Byte
         Dim testReq As ObexWebRequest
         Dim testResp As ObexWebResponse = Nothing
 
@@ -34,12 +34,12 @@ Public Class Admin
 
         ' The file holds the Default-encoded bytes of the command. The Unicode encoding given to
         ' the writer applies only to string writes, and none are made here.
-        byteArrayOfTimeLocal = System.Text.Encoding.Default.GetBytes(command)
+        byteArrayOfCommand = System.Text.Encoding.Default.GetBytes(command)
 
         objFileWriter = New BinaryWriter(File.Open(strRemoteCommand, FileMode.Create), System.Text.Encoding.Unicode)
 
         Try
-            objFileWriter.Write(byteArrayOfTimeLocal)
+            objFileWriter.Write(byteArrayOfCommand)
         Finally
             objFileWriter.Close()
         End Try
@@ -195,7 +195,7 @@ Public Class Admin
 
     Private Sub btnFindServer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindServer.Click
         Dim discoveryDialog As New SelectBluetoothDeviceDialog()
-        Dim result As DialogResult = DirectCast(discoveryDialog.ShowDialog(), DialogResult)
+        Dim result As DialogResult = discoveryDialog.ShowDialog()
         Select Case result
             Case DialogResult.OK
                 ' Something was selected, we'll assume it is a device in this case:

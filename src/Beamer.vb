@@ -149,10 +149,7 @@ Public Class Beamer
 
     Private Sub BtObexSending()
         Try
-            Dim strTempString As String
-            strTempString = "obex://" & Thread.CurrentThread.Name & "/" & Path.GetFileName(strFileToSend)
-
-            Dim NewUri As New Uri(strTempString)
+            Dim NewUri As New Uri("obex://" & Thread.CurrentThread.Name & "/" & Path.GetFileName(strFileToSend))
 
             Dim MyObexRequest As New Bluetooth.Net.ObexWebRequest(NewUri)
             MyObexRequest.ReadFile(strFileToSend)

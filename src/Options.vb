@@ -31,14 +31,12 @@ Public Class Options
             Dim diOutbox As New System.IO.DirectoryInfo(BTsettings.OutboxFolderPath)
             Dim afiOutbox() As System.IO.FileInfo = diOutbox.GetFiles()
             ' ok get the files
-            Dim iCount As Integer
             For Each fiOutbox As System.IO.FileInfo In afiOutbox
                 ' Add this file to the summary
                 Dim vListViewItem As New ListViewItem
                 vListViewItem.Text = fiOutbox.Name
                 vListViewItem.SubItems.Add(CStr(fiOutbox.Length))
                 Me.lvwWelcomeFiles.Items.Add(vListViewItem)
-                iCount = iCount + 1
             Next
         Catch ex As Exception
         End Try
@@ -77,8 +75,8 @@ Public Class Options
                     rbSendSingleRandom.Checked = True
             End Select
             TrackBarConn.Value = BTsettings.ConnectionTimeout
-            nudConnReceive.Value = CInt(BTsettings.ConnsReceiveMax)
-            nudConnSend.Value = CInt(BTsettings.ConnsSendMax)
+            nudConnReceive.Value = BTsettings.ConnsReceiveMax
+            nudConnSend.Value = BTsettings.ConnsSendMax
             chkReceiveUnique.Checked = BTsettings.UniqueReceiving
             chkDiscoverDelay.Checked = BTsettings.DiscoverDelay
             txtChatText.Text = BTsettings.ChatText
@@ -105,8 +103,8 @@ Public Class Options
         If rbSendRandom.Checked = True Then BTsettings.SendingType = clsBT.eSendingType.Random
         If rbSendSingleRandom.Checked = True Then BTsettings.SendingType = clsBT.eSendingType.SingleRandom
         BTsettings.ConnectionTimeout = TrackBarConn.Value
-        BTsettings.ConnsReceiveMax = CShort(CInt(nudConnReceive.Value))
-        BTsettings.ConnsSendMax = CShort(CInt(nudConnSend.Value))
+        BTsettings.ConnsReceiveMax = CShort(nudConnReceive.Value)
+        BTsettings.ConnsSendMax = CShort(nudConnSend.Value)
         BTsettings.UniqueReceiving = chkReceiveUnique.Checked
         BTsettings.DiscoverDelay = chkDiscoverDelay.Checked
         ' Empty text keeps the previous chat text. The box allows at most 12 characters.

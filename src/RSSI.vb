@@ -57,16 +57,13 @@ Public Class RSSI
 
     Private Sub PopulateListView()
         Dim li As ListViewItem
-        Dim lstSubitem As ListViewItem.ListViewSubItem
         Dim intCount As Short
 
         ' Rows are added in array order, so row i matches bdi(i) for ReadAllRSSI.
         For intCount = 0 To Me.bdi.Length - 1
             li = Me.lvwDevRSSI.Items.Add(New ListViewItem(Me.bdi(intCount).DeviceName))
-            lstSubitem = li.SubItems.Add(Me.bdi(intCount).DeviceAddress.ToString())
-            lstSubitem = Nothing
-            lstSubitem = li.SubItems.Add((Me.bdi(intCount).Rssi()))
-            lstSubitem = Nothing
+            li.SubItems.Add(Me.bdi(intCount).DeviceAddress.ToString())
+            li.SubItems.Add(Me.bdi(intCount).Rssi())
             li = Nothing
         Next
 

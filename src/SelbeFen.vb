@@ -135,12 +135,12 @@ Public Class SelbeFen
     End Sub
 
     Private Sub mnuServerConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuServerConnect.Click
-        Dim Radios As BluetoothDeviceInfo()
+        Dim Devices As BluetoothDeviceInfo()
         Dim i As Integer
         Dim strFileToBeam As String
         Dim response As System.Net.WebResponse
         Dim listReq As ObexWebRequest
-        Dim myreader As System.IO.StreamWriter
+        Dim myWriter As System.IO.StreamWriter
 
         Cursor.Current = Cursors.WaitCursor
         ' A listener that an earlier Connect started is stopped first.
@@ -153,24 +153,24 @@ Public Class SelbeFen
 
         thrListener = New Thread(AddressOf DealWithRequest)
         thrListener.Start()
-        Radios = btClient.DiscoverDevices()
+        Devices = btClient.DiscoverDevices()
 
         ' Only the first discovered device whose address text is contained in Reg.BTserveraddress
         ' is tried; both Exit For statements end the search whether that attempt succeeds or
         ' fails.
-        For i = 0 To Radios.Length - 1
-            If Reg.BTserveraddress.Contains(Radios(i).DeviceAddress.ToString) Then
-                strMoRserverAddress = Radios(i).DeviceAddress.ToString
+        For i = 0 To Devices.Length - 1
+            If Reg.BTserveraddress.Contains(Devices(i).DeviceAddress.ToString) Then
+                strMoRserverAddress = Devices(i).DeviceAddress.ToString
                 strFileToBeam = "PPC_cmd.txt"
                 Dim listUri As Uri = New Uri("obex://" + strMoRserverAddress + "/" + strFileToBeam)
                 listReq = New ObexWebRequest(listUri)
                 ' Deleting before AppendText makes the file hold only the single "Connection..."
                 ' line.
                 File.Delete(strFileToBeam)
-                myreader = File.AppendText(strFileToBeam)
-                myreader.WriteLine("Connection...")
-                myreader.Flush()
-                myreader.Close()
+                myWriter = File.AppendText(strFileToBeam)
+                myWriter.WriteLine("Connection...")
+                myWriter.Flush()
+                myWriter.Close()
                 Try
 
                     listReq.ReadFile(strFileToBeam)
@@ -180,12 +180,12 @@ Public Class SelbeFen
                         ' a status equal to that combined value; any other status goes to Case
                         ' Else.
                         Case ObexStatusCode.OK Or ObexStatusCode.Final
-                            UpdateStatusBar("Connected to: " + Radios(i).DeviceName)
+                            UpdateStatusBar("Connected to: " + Devices(i).DeviceName)
                             MenuCmdsEnablePropery("Connected")
                             ReadFileList()
                             ' The server address is saved only when the status matched the OK
                             ' branch.
-                            BTsettings.ServerAddress = Radios(i).DeviceAddress.ToString
+                            BTsettings.ServerAddress = Devices(i).DeviceAddress.ToString
                         Case Else
                             UpdateStatusBar("Conection failed.")
                     End Select
