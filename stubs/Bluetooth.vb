@@ -1,8 +1,7 @@
 ' Stand-in for the Bluetooth library that the program was written against: no radio or phone is
 ' driven here. It plays the air around this machine's radio with the folder that the environment
 ' variable BLUETOOTH_AIR names (radio, mode, inbox/SENDER/NAME, devices/ADDRESS/), and the server
-' that the program commands is a device there whose folder holds files/, as ../shared/STANDIN.md
-' lays it out.
+' that the program commands is a device there whose folder holds files/.
 
 Namespace Bluetooth.Net
 

@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 Imports TelneVo
 
-''' <summary>Admin CTRL against the server stand-in, opened by the test as the licence never lets the program (jobs 16 to 19).</summary>
+''' <summary>Admin CTRL against the server stand-in, opened by the test as the licence never lets the program.</summary>
 Public Class AdminTests
     Implements IDisposable
 

@@ -1,6 +1,6 @@
 Imports TelneVo
 
-''' <summary>Beamer (Commands > Beamer, jobs 11 and 12) and Locator (Tools > Locator, job 20).</summary>
+''' <summary>Beamer (Commands > Beamer) and Locator (Tools > Locator).</summary>
 Public Class BeamerTests
     Implements IDisposable
 

@@ -1,6 +1,6 @@
 Imports TelneVo
 
-''' <summary>The main window as a client of the server stand-in (jobs 2 to 9).</summary>
+''' <summary>The main window as a client of the server stand-in.</summary>
 Public Class ClientTests
     Implements IDisposable
 

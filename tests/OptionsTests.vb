@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 Imports TelneVo
 
-''' <summary>Options (Tools > Options, jobs 21 to 23), shown modal from the main window as the program does.</summary>
+''' <summary>Options (Tools > Options), shown modal from the main window as the program does.</summary>
 Public Class OptionsTests
     Implements IDisposable
 

@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Imports TelneVo
 
 ''' <summary>
-''' Super Beamer, opened from a started main window as the program does (jobs 13, 14, 15 and 27).
+''' Super Beamer, opened from a started main window as the program does.
 ''' The stand-in's pushes end at once, so a round may leave a phone to the next one: the tests wait
 ''' for the state that the rounds come to.
 ''' </summary>
